@@ -82,23 +82,31 @@ int64_t GetForegroundWindow(void)
     return (int64_t)focus;
 }
 
-/* The window's title into buf (at most cch-1 bytes and a NUL); its length, 0 for none. */
+/* The window's title in UTF-8 (Mono's ANSI) into buf, at most cch-1 bytes and a NUL; its length,
+ * 0 for none. _NET_WM_NAME first, else WM_NAME in whatever encoding it was set. */
 int64_t GetWindowTextA(int64_t hwnd, char *buf, int64_t cch)
 {
-    char *name = NULL;
+    XTextProperty prop;
+    char **list = NULL;
+    int count = 0;
     int64_t len = 0;
     if (cch <= 0)
         return 0;
     buf[0] = 0;
     if (!hwnd || !begin())
         return 0;
-    if (XFetchName(dpy, (Window)hwnd, &name) && name) {
-        len = strlen(name);
-        if (len > cch - 1)
-            len = cch - 1;
-        memcpy(buf, name, len);
-        buf[len] = 0;
-        XFree(name);
+    if (XGetTextProperty(dpy, (Window)hwnd, &prop, XInternAtom(dpy, "_NET_WM_NAME", False))
+        || XGetWMName(dpy, (Window)hwnd, &prop)) {
+        if (Xutf8TextPropertyToTextList(dpy, &prop, &list, &count) >= Success && count > 0) {
+            len = strlen(list[0]);
+            if (len > cch - 1)
+                len = cch - 1;
+            memcpy(buf, list[0], len);
+            buf[len] = 0;
+        }
+        if (list)
+            XFreeStringList(list);
+        XFree(prop.value);
     }
     done();
     return len;
