@@ -10,8 +10,8 @@ Public Class FormTests
 
     ReadOnly form As New Form1
     ReadOnly ini As String = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "Rpset.ini")
-    ReadOnly target As Process = Process.Start("xmessage", "-geometry 300x100+50+60 -title target hello")
-    ReadOnly targetId As String = X11.Run("xdotool", "search --sync --name ^target$").Trim()
+    ReadOnly target As Process = Process.Start("xmessage", "-geometry 300x100+50+60 -title 记事本 hello")
+    ReadOnly targetId As String = X11.Run("xdotool", "search --sync --name ^记事本$").Trim()
 
     Public Sub New()
         File.Delete(ini)
@@ -80,7 +80,7 @@ Public Class FormTests
     <Fact>
     Public Sub CaptureFillsTheFormFromTheFocusedWindow()
         Capture()
-        Assert.Equal("target", form.Label1.Text.TrimEnd(ControlChars.NullChar))
+        Assert.Equal("记事本", form.Label1.Text.TrimEnd(ControlChars.NullChar))
         Assert.Equal(Place(), Boxes())
         Assert.Equal("X:50  Y:60  W:302  H:102", form.Label2.Text)
     End Sub
@@ -89,7 +89,7 @@ Public Class FormTests
     Public Sub ApplyOkMovesTheWindowAndSavesTheNumbers()
         Capture()
         Type({"120", "130", "200", "150"})
-        Assert.StartsWith("是否确认修改< target", ClickApply("OK"))
+        Assert.StartsWith("是否确认修改< 记事本", ClickApply("OK"))
         Assert.Equal({"120", "130", "200", "150"}, Place())
         Assert.Equal({"x=120", "y=130", "w=200", "h=150"}, File.ReadAllLines(ini))
     End Sub
@@ -100,7 +100,7 @@ Public Class FormTests
         Assert.Equal(prompt, ClickApply("OK"))
         Capture()
         Type({"120", "130", "200", "150"})
-        Assert.StartsWith("是否确认修改< target", ClickApply("Cancel"))
+        Assert.StartsWith("是否确认修改< 记事本", ClickApply("Cancel"))
         ' Where xmessage placed it: 300x100 inside a 1-pixel border.
         Assert.Equal({"50", "60", "302", "102"}, Place())
         target.Kill()
