@@ -50,8 +50,8 @@ int GetAsyncKeyState(int64_t vkey)
         down = key_down(keys, XK_Shift_L) || key_down(keys, XK_Shift_R);
     else if (vkey == 0x12)
         down = key_down(keys, XK_Alt_L) || key_down(keys, XK_Alt_R);
-    else if (vkey >= 'A' && vkey <= 'Z')
-        down = key_down(keys, XK_a + (vkey - 'A'));
+    else if (vkey == 0x4C)
+        down = key_down(keys, XK_l);
     else
         down = 0;
     done();
