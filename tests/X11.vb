@@ -2,7 +2,7 @@
 Module X11
 
     Function Run(command As String, arguments As String) As String
-        Dim p = Process.Start(New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim p = Process.Start(New ProcessStartInfo(command, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Dim output = p.StandardOutput.ReadToEnd()
         p.WaitForExit()
         Return output
