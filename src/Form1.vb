@@ -1,9 +1,9 @@
 Imports System.IO
 Public Class Form1
 
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vkey As Long) As Integer '取得异步键状态
+    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vkey As Integer) As Integer '取得异步键状态
 
-    Private Declare Function GetForegroundWindow Lib "user32" () As Long
+    Private Declare Function GetForegroundWindow Lib "user32" () As Integer
 
     Private Const V_KeyL = &H4C
     Private Const V_KeyAlt = &H12
@@ -13,8 +13,8 @@ Public Class Form1
     Private Spath1 As String
     '声明API
     Private Declare Function GetWindowText Lib "user32" _
-    Alias "GetWindowTextA" (ByVal hwnd As Long, _
-    ByVal lpString As String, ByVal cch As Long) As Long
+    Alias "GetWindowTextA" (ByVal hwnd As Integer, _
+    ByVal lpString As String, ByVal cch As Integer) As Integer
 
 
     Private Declare Function GetWindowRect Lib "user32" (ByVal hWnd As Integer, ByRef lpRect As RECT) As Integer
@@ -79,7 +79,7 @@ Public Class Form1
         ' since capture forces a new capture.
         If Label1.Text = Label7.Text Then
             Dim sAns As Integer
-            sAns = MsgBox("是否确认修改< " & Label1.Text & " >的窗口位置大小?", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.Question, )
+            sAns = MsgBox("是否确认修改< " & Label1.Text & " >的窗口位置大小?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, )
             ' MsgBox returns 1 for OK, so Cancel leaves the window and the file untouched.
             If sAns = 1 Then
                 ' Val reads the leading number and gives 0 for text that is not numeric.

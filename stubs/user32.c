@@ -39,7 +39,7 @@ static int key_down(const char *keys, KeySym sym)
 }
 
 /* 32768 while the key is held, 32769 when it was up at the previous query of that key, 0 when up. */
-int GetAsyncKeyState(int64_t vkey)
+int GetAsyncKeyState(int32_t vkey)
 {
     char keys[32];
     int down;
@@ -61,7 +61,7 @@ int GetAsyncKeyState(int64_t vkey)
 }
 
 /* The top-level window (a child of the root) that holds the input focus; 0 when none. */
-int64_t GetForegroundWindow(void)
+int32_t GetForegroundWindow(void)
 {
     Window focus, root, parent, *children;
     unsigned int n;
@@ -79,24 +79,24 @@ int64_t GetForegroundWindow(void)
         focus = parent;
     }
     done();
-    return (int64_t)focus;
+    return (int32_t)focus;
 }
 
 /* The window's title in UTF-8 (Mono's ANSI) into buf, at most cch-1 bytes and a NUL; its length,
  * 0 for none. _NET_WM_NAME first, else WM_NAME in whatever encoding it was set. */
-int64_t GetWindowTextA(int64_t hwnd, char *buf, int64_t cch)
+int32_t GetWindowTextA(int32_t hwnd, char *buf, int32_t cch)
 {
     XTextProperty prop;
     char **list = NULL;
     int count = 0;
-    int64_t len = 0;
+    int32_t len = 0;
     if (cch <= 0)
         return 0;
     buf[0] = 0;
     if (!hwnd || !begin())
         return 0;
-    if (XGetTextProperty(dpy, (Window)hwnd, &prop, XInternAtom(dpy, "_NET_WM_NAME", False))
-        || XGetWMName(dpy, (Window)hwnd, &prop)) {
+    if (XGetTextProperty(dpy, (Window)(uint32_t)hwnd, &prop, XInternAtom(dpy, "_NET_WM_NAME", False))
+        || XGetWMName(dpy, (Window)(uint32_t)hwnd, &prop)) {
         if (Xutf8TextPropertyToTextList(dpy, &prop, &list, &count) >= Success && count > 0) {
             len = strlen(list[0]);
             if (len > cch - 1)
