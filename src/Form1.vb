@@ -80,8 +80,8 @@ Public Class Form1
         If Label1.Text = Label7.Text Then
             Dim sAns As Integer
             sAns = MsgBox("是否确认修改< " & Label1.Text & " >的窗口位置大小?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, )
-            ' MsgBox returns 1 for OK, so Cancel leaves the window and the file untouched.
-            If sAns = 1 Then
+            ' Cancel leaves the window and the file untouched.
+            If sAns = MsgBoxResult.Ok Then
                 ' Val reads the leading number and gives 0 for text that is not numeric.
                 MoveWindow(ForegroundWindowHwnd, Val(TextBox1.Text), Val(TextBox2.Text), Val(TextBox3.Text), Val(TextBox4.Text), 1)
                 Dim sWrite As String = "x=" & TextBox1.Text & vbCrLf & "y=" & TextBox2.Text & vbCrLf & "w=" & TextBox3.Text & vbCrLf & "h=" & TextBox4.Text
